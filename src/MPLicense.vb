@@ -65,9 +65,10 @@ Public Class MPLicense : Implements IDisposable
         'Check license
         Try
             GetKeys()
-            ' Any trial key previously written on this machine blocks a new trial.
-            ' lPreviousTrialDetected lets the caller tell this case apart from other failures.
-            If Not IsNothing(_existingTrialKey) Then
+            ' Any trial key previously written on this machine blocks a new trial; an empty
+            ' value counts as none. lPreviousTrialDetected lets the caller tell this case apart
+            ' from other failures.
+            If Not String.IsNullOrEmpty(_existingTrialKey) Then
                 If IsTrue(CInt(lic.GetStatus()), 64) Then
                     XtraMessageBox.Show("Could not activate trial license. Application's local key has expired.", "Trial License Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                     Return False
@@ -132,9 +133,9 @@ Public Class MPLicense : Implements IDisposable
     End Function
 
     Private Sub GetKeys()
-        ' Registry.GetValue returns the default only when the value is missing. It returns
-        ' Nothing when the key itself is absent, so later callers guard _existingTrialKey
-        ' before calling Replace.
+        ' Registry.GetValue returns the default only when the value is missing. On Windows it
+        ' returns Nothing when the key itself is absent (Mono returns the default), so later
+        ' callers guard _existingTrialKey before calling Replace.
         Me.IsSubscription = CBool(My.Computer.Registry.GetValue(_keyStorage, "IsSubscription", False))
         ' The trial key is read from a fixed machine-wide key, not from _keyStorage.
         ' ActivateTrial uses it to refuse a second trial, and release and upgrade checks use

@@ -15,7 +15,7 @@ Public Class MPLicenseActivate
             procStartValues.ErrorDialog = True
             procStartValues.ErrorDialogParentHandle = Handle
             procStartValues.FileName = Application.ExecutablePath
-            procStartValues.Arguments = "//unattended activate"
+            procStartValues.Arguments = "/auto"
             ' The runas verb asks Windows to start the new process with administrator rights.
             procStartValues.Verb = "runas"
             ' The key, computer key and mode are saved before the elevated copy starts, because

@@ -50,13 +50,13 @@ Public Class MPTrialActivate
             start.ErrorDialog = True
             start.ErrorDialogParentHandle = Me.Handle
             start.FileName = Application.ExecutablePath
-            start.Arguments = "Activate"
-            ' The "runas" verb asks the shell for elevation. The "Activate" argument tells the new
-            ' instance what to do.
+            start.Arguments = "/auto"
+            ' The "runas" verb asks the shell for elevation. With "/auto" the new instance reads
+            ' the saved data, and its trial form completes the sign-up by itself.
             start.Verb = "runas"
 
             'save off for the admin process
-            SaveMPUpdateData("MPActivate", FirstName, LastName, EmailAddress, Phone, FoundVia, EmailCourse, Newsletter)
+            SaveMPUpdateData("activate", FirstName, LastName, EmailAddress, Phone, FoundVia, EmailCourse, Newsletter)
 
             System.Diagnostics.Process.Start(start)
             ' Closed without setting DialogResult, so a modal caller of this instance gets Cancel.

@@ -89,7 +89,6 @@ Partial Class ProxyServer
         '
         'txtPassword
         '
-        Me.txtPassword.DataBindings.Add(New System.Windows.Forms.Binding("ReadOnly", My.MySettings.Default, "Password", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtPassword.Enabled = False
         Me.txtPassword.Location = New System.Drawing.Point(84, 128)
         Me.txtPassword.Name = "txtPassword"
@@ -100,7 +99,6 @@ Partial Class ProxyServer
         '
         'txtDomain
         '
-        Me.txtDomain.DataBindings.Add(New System.Windows.Forms.Binding("ReadOnly", My.MySettings.Default, "Domain", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtDomain.Enabled = False
         Me.txtDomain.Location = New System.Drawing.Point(84, 101)
         Me.txtDomain.Name = "txtDomain"
@@ -110,7 +108,6 @@ Partial Class ProxyServer
         '
         'txtUser
         '
-        Me.txtUser.DataBindings.Add(New System.Windows.Forms.Binding("ReadOnly", My.MySettings.Default, "Username", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.txtUser.Enabled = False
         Me.txtUser.Location = New System.Drawing.Point(84, 74)
         Me.txtUser.Name = "txtUser"

@@ -10,9 +10,9 @@ Public Class ReleaseForm
 				si.ErrorDialog = True
 				si.ErrorDialogParentHandle = Me.Handle
 				si.FileName = Application.ExecutablePath
-				si.Arguments = "Release"
-				' "runas" makes Windows ask for elevation. The new instance receives "Release",
-				' and this non-elevated one closes.
+				si.Arguments = "/auto /release_wpf_preview"
+				' "runas" makes Windows ask for elevation. The new instance opens this form again
+				' and completes the saved release, and this non-elevated one closes.
 				si.Verb = "runas"
 				VistaTools.SaveMPUpdateData("Release")
 				Process.Start(si)

@@ -61,9 +61,9 @@ Module mplStart
                 If oLic.MaintenancePlanOK Then
                     ' Installer lookup order: the registry install_location, then Program Files,
                     ' then the startup folder.
-                    Dim sCommand As String = CStr(My.Computer.Registry.LocalMachine.GetValue(My.Settings.RegistryBase_App & "install_location", ""))
+                    Dim sCommand As String = CStr(My.Computer.Registry.GetValue(My.Settings.RegistryBase_App, "install_location", ""))
                     If String.Empty.Equals(sCommand) OrElse Not My.Computer.FileSystem.FileExists(sCommand) Then
-                        sCommand = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.ProgramFiles, "\PerceptiveMCAgent\MCInstaller.exe")
+                        sCommand = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.ProgramFiles, "PerceptiveMCAgent\MCInstaller.exe")
                         If Not My.Computer.FileSystem.FileExists(sCommand) Then
                             sCommand = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "MCInstaller.exe")
                             If Not My.Computer.FileSystem.FileExists(sCommand) Then
