@@ -20,7 +20,7 @@ Public Class JobTests
         Assert.False(activated)
         Assert.Equal(vbCrLf & "Error activating trial key: The licence server refused CreateActivationKeyWithExpiryDate: it grants nothing.", Assert.Single(messages))
 
-        Dim run = RunWizard("", "License File Error=Return", "Activate Perceptive Scheduler=Escape")
+        Dim run = RunWizard("", "License File Error=" & PressReturn, "Activate Perceptive Scheduler=" & PressEscape)
         Assert.Equal({"License File Error", "Activate Perceptive Scheduler"}, run.Windows)
         Assert.Equal(4, run.ExitCode)
     End Sub
@@ -51,7 +51,7 @@ Public Class JobTests
         Assert.Equal("CK98", Registry.GetValue(LicenceKey, "CompKey", Nothing))
 
         Store(LicenceKey, "CompKey", "CK98")
-        Dim run = RunWizard("", "License File Error=Return", "Cancel=click")
+        Dim run = RunWizard("", "License File Error=" & PressReturn, "Cancel=" & ClickIt)
         Assert.Equal({"License File Error", "Cancel"}, run.Windows)
         Assert.Equal(2, run.ExitCode)
     End Sub
@@ -82,7 +82,7 @@ Public Class JobTests
     Public Sub SilentRelease_AsksTheServerWithoutAWindow()
         Store(LicenceKey, "ActKey", "ABCD1234")
         Store(LicenceKey, "CompKey", "CK98")
-        Dim run = RunWizard("/release", "Release License=Return", "ActivationWizard=Return")
+        Dim run = RunWizard("/release", "Release License=" & PressReturn, "ActivationWizard=" & PressReturn)
         Assert.Empty(run.Windows)
         Assert.Equal(0, run.ExitCode)
     End Sub
@@ -96,7 +96,7 @@ Public Class JobTests
         Assert.Equal({"Do you really want to RELEASE Media Phone license?", vbCrLf & "Error releasing license: The licence server refused ReleaseLicense: it grants nothing."}, messages)
         Assert.Equal("CK98", Registry.GetValue(LicenceKey, "CompKey", Nothing))
 
-        Dim run = RunWizard("/release_wpf_preview", "Cancel=click")
+        Dim run = RunWizard("/release_wpf_preview", "Cancel=" & ClickIt)
         Assert.Equal({"Cancel"}, run.Windows)
         Assert.Equal(0, run.ExitCode)
     End Sub
@@ -110,7 +110,7 @@ Public Class JobTests
             Process.Start("chmod", "+x """ & installer & """").WaitForExit()
             Store(AppKey, "install_location", installer)
 
-            Dim run = RunWizard("/update", "ActivationWizard=Return", "License Error=Return")
+            Dim run = RunWizard("/update", "ActivationWizard=" & PressReturn, "License Error=" & PressReturn)
             Assert.Empty(run.Windows)
             Assert.Equal(0, run.ExitCode)
             Dim deadline = DateTime.Now.AddSeconds(10)
@@ -125,30 +125,30 @@ Public Class JobTests
 
     <Fact>
     Public Sub UpgradeCheck_Exits0WithoutAKey_And1WithAnExpiredPlan()
-        Dim run = RunWizard("/ok_to_upgrade", "License Error=Return")
+        Dim run = RunWizard("/ok_to_upgrade", "License Error=" & PressReturn)
         Assert.Empty(run.Windows)
         Assert.Equal(0, run.ExitCode)
 
         Store(LicenceKey, "ActKey", "ABCD1234")
-        run = RunWizard("/ok_to_upgrade", "License Error=Return")
+        run = RunWizard("/ok_to_upgrade", "License Error=" & PressReturn)
         Assert.Equal({"License Error"}, run.Windows)
         Assert.Equal(1, run.ExitCode)
     End Sub
 
     <Fact>
     Public Sub SilentActivation_Exits1OnTheServersRefusal_And0WithoutABar()
-        Dim run = RunWizard("/cmdline:x|ABCD-1234", "ActivationWizard=Return")
+        Dim run = RunWizard("/cmdline:x|ABCD-1234", "ActivationWizard=" & PressReturn)
         Assert.Equal({"ActivationWizard"}, run.Windows)
         Assert.Equal(1, run.ExitCode)
 
-        run = RunWizard("/cmdline:x", "ActivationWizard=Return")
+        run = RunWizard("/cmdline:x", "ActivationWizard=" & PressReturn)
         Assert.Equal({"ActivationWizard"}, run.Windows)
         Assert.Equal(0, run.ExitCode)
     End Sub
 
     <Fact>
     Public Sub Setup_SaysItCannotLaunchTheProductWhenItIsMissing()
-        Dim run = RunWizard("/setup_mp", "Licensing Error=Return")
+        Dim run = RunWizard("/setup_mp", "Licensing Error=" & PressReturn)
         Assert.Equal({"Licensing Error"}, run.Windows)
         Assert.Equal(0, run.ExitCode)
     End Sub
@@ -156,16 +156,21 @@ Public Class JobTests
     <Fact>
     Public Sub Validity_WithAComputerKeyTheServerRefuses_Exits1015()
         Store(LicenceKey, "CompKey", "CK98")
-        Dim run = RunWizard("/showvalid", "License File Error=Return")
+        Dim run = RunWizard("/showvalid", "License File Error=" & PressReturn)
         Assert.Equal({"License File Error", "License File Error"}, run.Windows)
         ' Linux keeps the low 8 bits of an exit code.
         Assert.Equal(1015 And &HFF, run.ExitCode)
     End Sub
 
     <Fact>
-    Public Sub ElevatedHandOff_TheCopyStartedWithAutoCompletesTheSavedTrialSignUp()
-        VistaTools.SaveMPUpdateData("activate", "Ada", "Lovelace", "ada@example.org", "", "A Friend", "False", "False")
-        Dim run = RunWizard("/auto", "License File Error=Return", "ActivationWizard=Return")
+    Public Sub ElevatedHandOff_ANonAdminsTrialFormSavesItsDataAndStartsACopyWithAuto_WhichCompletesTheSignUp()
+        Dim handOff = HandOffAsNobody("", "License File Error=" & PressReturn,
+                                      "Activate Perceptive Scheduler=windowfocus {0} sleep 0.3 type ""Ada" & vbTab & "Lovelace" & vbTab & "ada@example.org" & vbTab & vbTab & "A Friend""",
+                                      "Activate Now=" & ClickIt)
+        Assert.Equal("/auto", handOff.CopySwitches)
+        Assert.StartsWith("Action,activate" & Environment.NewLine & "FirstName,Ada" & Environment.NewLine & "LastName,Lovelace", handOff.Saved)
+
+        Dim run = RunWizard("/auto", "License File Error=" & PressReturn, "ActivationWizard=" & PressReturn)
         Assert.Equal({"License File Error", "ActivationWizard"}, run.Windows)
         Assert.Equal(4, run.ExitCode)
     End Sub

@@ -87,23 +87,70 @@ Public MustInherit Class LicensingTest
         Return messages
     End Function
 
-    ''' <summary>
-    ''' Starts ActivationWizard.exe under Mono with the switches and, while it runs, presses a key in
-    ''' each window named in answers ("title=key", or "title=click" to click it). Returns the exit code and the title of each window answered.
-    ''' </summary>
+    Protected Const PressReturn As String = "key --window {0} Return"
+    Protected Const PressEscape As String = "key --window {0} Escape"
+    Protected Const ClickIt As String = "mousemove --window {0} 10 15 click 1"
+
+    Private Shared ReadOnly WizardPath As String = GetType(MPLicense).Assembly.Location
+
+    ''' <summary>Starts ActivationWizard.exe under Mono with the switches; see Answer.</summary>
     Protected Shared Function RunWizard(ByVal switches As String, ParamArray answers As String()) As (ExitCode As Integer, Windows As List(Of String))
-        Dim start As New ProcessStartInfo("mono", """" & GetType(IxbeLix.MPLicense).Assembly.Location & """ " & switches) With {.UseShellExecute = False}
+        Return Answer(New ProcessStartInfo("mono", """" & WizardPath & """ " & switches), answers)
+    End Function
+
+    ''' <summary>
+    ''' Runs ActivationWizard.exe as nobody, who is no administrator, from a copy of its folder, and
+    ''' returns the hand-off data that it saved and the switches of the copy that it started, which
+    ''' is then ended.
+    ''' </summary>
+    Protected Shared Function HandOffAsNobody(ByVal switches As String, ParamArray answers As String()) As (Saved As String, CopySwitches As String)
+        Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Dim cookie = Path.Combine(folder, "cookie")
+        Try
+            For Each file In Directory.GetFiles(Path.GetDirectoryName(WizardPath))
+                IO.File.Copy(file, Path.Combine(folder, Path.GetFileName(file)))
+            Next
+            Dim start As New ProcessStartInfo("runuser", "-u nobody -- mono """ & Path.Combine(folder, "ActivationWizard.exe") & """ " & switches)
+            If File.Exists(Environment.GetEnvironmentVariable("XAUTHORITY")) Then
+                ' nobody reaches this display with a readable copy of its cookie.
+                File.Copy(Environment.GetEnvironmentVariable("XAUTHORITY"), cookie)
+                RunTool("chmod", "644 """ & cookie & """")
+                start.EnvironmentVariables("XAUTHORITY") = cookie
+            End If
+            Answer(start, answers)
+            Dim copy = ""
+            Dim deadline = DateTime.Now.AddSeconds(10)
+            While copy = "" AndAlso DateTime.Now < deadline
+                copy = String.Join("", RunTool("pgrep", "-u nobody -a -f ActivationWizard.exe"))
+            End While
+            Return (File.ReadAllText(HandOffFile), copy.Substring(copy.IndexOf("ActivationWizard.exe") + "ActivationWizard.exe ".Length))
+        Finally
+            RunTool("pkill", "-u nobody -f ActivationWizard.exe")
+            Directory.Delete(folder, True)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Starts the program and, while it runs, answers each window named in answers ("title=xdotool
+    ''' commands", {0} the window) once it has stood for a second. Returns the exit code and the title of each
+    ''' window answered.
+    ''' </summary>
+    Private Shared Function Answer(ByVal start As ProcessStartInfo, ByVal answers As String()) As (ExitCode As Integer, Windows As List(Of String))
+        start.UseShellExecute = False
         start.EnvironmentVariables("MONO_IOMAP") = "all"
-        Dim windows As New List(Of String), sighted As New HashSet(Of String), answered As New HashSet(Of String)
+        Dim windows As New List(Of String), sighted As New Dictionary(Of String, DateTime), answered As New HashSet(Of String)
         Using wizard = Process.Start(start)
             Dim deadline = DateTime.Now.AddSeconds(60)
             While Not wizard.WaitForExit(300)
-                If DateTime.Now > deadline Then wizard.Kill() : Throw New TimeoutException("ActivationWizard " & switches & " still runs; windows answered: " & String.Join(", ", windows))
-                For Each answer In answers.Select(Function(a) a.Split("="c))
-                    For Each id In Xdotool("search --onlyvisible --name ""^" & answer(0) & "$""")
-                        ' A window is answered from its second sighting on: Mono may replace a new window at once.
-                        If Not sighted.Add(id) AndAlso answered.Add(id) Then windows.Add(answer(0))
-                        If answered.Contains(id) Then Xdotool(If(answer(1) = "click", "mousemove --window " & id & " 5 5 click 1", "key --window " & id & " " & answer(1)))
+                If DateTime.Now > deadline Then wizard.Kill() : Throw New TimeoutException(start.Arguments & " still runs; windows answered: " & String.Join(", ", windows))
+                For Each reply In answers.Select(Function(a) a.Split({"="c}, 2))
+                    For Each id In RunTool("xdotool", "search --onlyvisible --name ""^" & reply(0) & "$""")
+                        ' Answered once it has stood for a second: Mono may replace a new window at once.
+                        If Not sighted.ContainsKey(id) Then sighted(id) = DateTime.Now
+                        If DateTime.Now - sighted(id) >= TimeSpan.FromSeconds(1) AndAlso answered.Add(id) Then
+                            windows.Add(reply(0))
+                            RunTool("xdotool", String.Format(reply(1), id))
+                        End If
                     Next
                 Next
             End While
@@ -111,10 +158,10 @@ Public MustInherit Class LicensingTest
         End Using
     End Function
 
-    Private Shared Function Xdotool(ByVal arguments As String) As String()
-        Using tool = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
-            Dim output = tool.StandardOutput.ReadToEnd()
-            tool.WaitForExit()
+    Private Shared Function RunTool(ByVal tool As String, ByVal arguments As String) As String()
+        Using run = Process.Start(New ProcessStartInfo(tool, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+            Dim output = run.StandardOutput.ReadToEnd()
+            run.WaitForExit()
             Return output.Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
         End Using
     End Function
