@@ -91,7 +91,7 @@ Public Class EvalForm
     ''' <remarks></remarks>
     Public Function ShowActivateForm() As System.Windows.Forms.DialogResult
         Try
-            Dim app As Process = Process.Start(System.Windows.Forms.Application.StartupPath & "\ActivationWizard.exe")
+            Dim app As Process = Process.Start(System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "ActivationWizard.exe"))
             ' This blocks the UI thread until the wizard exits, and ExitCode can be read only
             ' after exit.
             app.WaitForExit()
