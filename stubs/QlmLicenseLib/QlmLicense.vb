@@ -82,7 +82,7 @@ Namespace QlmLicenseLib
 
         Public Sub GetDataSet(ByVal productID As String, ByVal query As String, ByRef data As String, ByRef errorMessage As String)
             data = String.Empty
-            errorMessage = XElement.Parse(Refusal("GetDataSet")).Value
+            errorMessage = RefusalText("GetDataSet")
         End Sub
 
         Public Sub GetUserData(ByVal productID As String, ByVal activationKey As String, ByRef data As String)
@@ -107,8 +107,11 @@ Namespace QlmLicenseLib
         End Function
 
         Private Shared Function Refusal(ByVal callName As String) As String
-            Return New XElement("refused", New XAttribute("call", callName),
-                                String.Format("The licence server refused {0}: it grants nothing.", callName)).ToString()
+            Return New XElement("refused", New XAttribute("call", callName), RefusalText(callName)).ToString()
+        End Function
+
+        Private Shared Function RefusalText(ByVal callName As String) As String
+            Return String.Format("The licence server refused {0}: it grants nothing.", callName)
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
