@@ -166,18 +166,15 @@ Public Class RuleTests
                               proxy.txtPassword.Text = "secret"
                               proxy.Button2.PerformClick()
                           End Sub
-        Answering(Sub() Call New MPTrialActivate().ShowDialog(),
-                  Sub(form)
-                      If TypeOf form Is ProxyServer Then answerProxy(DirectCast(form, ProxyServer)) : Return
-                      DirectCast(form, MPTrialActivate).btnProxy.PerformClick()
-                      form.Close()
-                  End Sub)
-        Answering(Sub() Call New MPLicenseActivate().ShowDialog(),
-                  Sub(form)
-                      If TypeOf form Is ProxyServer Then answerProxy(DirectCast(form, ProxyServer)) : Return
-                      DirectCast(form, MPLicenseActivate).btnProxy.PerformClick()
-                      form.Close()
-                  End Sub)
+        Dim trial As New MPTrialActivate, activation As New MPLicenseActivate
+        For Each owner In {Tuple.Create(Of Form, Button)(trial, trial.btnProxy), Tuple.Create(Of Form, Button)(activation, activation.btnProxy)}
+            Answering(Sub() owner.Item1.ShowDialog(),
+                      Sub(form)
+                          If TypeOf form Is ProxyServer Then answerProxy(DirectCast(form, ProxyServer)) : Return
+                          owner.Item2.PerformClick()
+                          form.Close()
+                      End Sub)
+        Next
         Assert.Equal({True, True, True, True, True, True, True, True}, states)
         Assert.Equal({"", "", ""}, {Settings.Username, Settings.Domain, Settings.Password})
     End Sub
