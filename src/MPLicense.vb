@@ -525,7 +525,7 @@ Public Class MPLicense : Implements IDisposable
         If _maintenancePlanDate > lCurrent Then
             Return True
         Else
-            lMsg = String.Format("This product has expired and can no longer be executed. If you have purchased a maintenance plan resulting in a new activation key, please enter it by using the 'Administration | License Dialog' menu command. Otherwise insert a valid subscription CD and download the new activation key from that CD. {0}({1})", Format(CDate(_maintenancePlanDate), "shortdate"), vbCrLf)
+            lMsg = String.Format("This product has expired and can no longer be executed. If you have purchased a maintenance plan resulting in a new activation key, please enter it by using the 'Administration | License Dialog' menu command. Otherwise insert a valid subscription CD and download the new activation key from that CD. {0}({1})", vbCrLf, Format(CDate(_maintenancePlanDate), "Short Date"))
             XtraMessageBox.Show(lMsg, "License Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         Return False
@@ -545,7 +545,7 @@ Public Class MPLicense : Implements IDisposable
         If lExpires > lCurrent Then
             Return True
         Else
-            lMsg = String.Format("The current license is active until{0}. Are you sure you want to perform the upgrade?", Format(lExpires, "shortdate"), vbCrLf)
+            lMsg = String.Format("The current license is active until{0}. Are you sure you want to perform the upgrade?", Format(lExpires, "Short Date"), vbCrLf)
             XtraMessageBox.Show(lMsg, "License Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         Return False

@@ -44,8 +44,10 @@ Public Class RuleTests
         Store(LicenceKey, "ActKey", "ABCD1234")
         Dim messages = check()
         Assert.Equal({False, False}, passes.Skip(4))
-        Assert.StartsWith("The current license is active until", messages(0))
+        Dim planDate = Format(Date.MinValue, "Short Date")
+        Assert.Equal("The current license is active until" & planDate & ". Are you sure you want to perform the upgrade?", messages(0))
         Assert.StartsWith("This product has expired and can no longer be executed.", messages(1))
+        Assert.EndsWith("download the new activation key from that CD. " & vbCrLf & "(" & planDate & ")", messages(1))
     End Sub
 
     <Fact>

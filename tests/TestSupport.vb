@@ -106,6 +106,7 @@ Public MustInherit Class LicensingTest
     Protected Shared Function HandOffAsNobody(ByVal switches As String, ParamArray answers As String()) As (Saved As String, CopySwitches As String)
         Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         Dim cookie = Path.Combine(folder, "cookie")
+        Dim copy = ""
         Try
             For Each file In Directory.GetFiles(Path.GetDirectoryName(WizardPath))
                 IO.File.Copy(file, Path.Combine(folder, Path.GetFileName(file)))
@@ -118,14 +119,14 @@ Public MustInherit Class LicensingTest
                 start.EnvironmentVariables("XAUTHORITY") = cookie
             End If
             Answer(start, answers)
-            Dim copy = ""
             Dim deadline = DateTime.Now.AddSeconds(10)
             While copy = "" AndAlso DateTime.Now < deadline
-                copy = String.Join("", RunTool("pgrep", "-u nobody -a -f ActivationWizard.exe"))
+                ' Only the copy started from this folder: "<id> mono <folder>/ActivationWizard.exe <switches>".
+                copy = String.Join("", RunTool("pgrep", "-u nobody -a -f """ & Path.Combine(folder, "ActivationWizard.exe") & """"))
             End While
             Return (File.ReadAllText(HandOffFile), copy.Substring(copy.IndexOf("ActivationWizard.exe") + "ActivationWizard.exe ".Length))
         Finally
-            RunTool("pkill", "-u nobody -f ActivationWizard.exe")
+            If copy <> "" Then RunTool("kill", copy.Split(" "c)(0))
             Directory.Delete(folder, True)
         End Try
     End Function
