@@ -21,7 +21,13 @@ Public Class MPLicenseActivate
             ' The key, computer key and mode are saved before the elevated copy starts, because
             ' that copy reads them back in the Shown handler.
             VistaTools.SaveMPUpdateData("activate", txtActivationKey.Text, txtComputerKey.Text, rgrpInternetActivation.EditValue)
-            System.Diagnostics.Process.Start(procStartValues)
+            Try
+                System.Diagnostics.Process.Start(procStartValues)
+            Catch
+                ' The elevation was declined or failed: the saved data goes and this form stays open.
+                VistaTools.DeleteFile()
+                Exit Sub
+            End Try
             ' This non-elevated instance closes at once and leaves the activation to the elevated
             ' copy.
             Me.Close()
@@ -109,7 +115,12 @@ Public Class MPLicenseActivate
             Me.Enabled = False
             ' DoEvents lets the form paint before ActivateLicense blocks the UI thread.
             Application.DoEvents()
-            ActivateLicense()
+            Try
+                ActivateLicense()
+            Catch exp As Exception
+                MessageBox.Show(exp.Message, "Activation Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Me.Close()
+            End Try
         End If
     End Sub
 End Class

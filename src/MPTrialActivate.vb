@@ -58,7 +58,13 @@ Public Class MPTrialActivate
             'save off for the admin process
             SaveMPUpdateData("activate", FirstName, LastName, EmailAddress, Phone, FoundVia, EmailCourse, Newsletter)
 
-            System.Diagnostics.Process.Start(start)
+            Try
+                System.Diagnostics.Process.Start(start)
+            Catch
+                ' The elevation was declined or failed: the saved data goes and this form stays open.
+                DeleteFile()
+                Return
+            End Try
             ' Closed without setting DialogResult, so a modal caller of this instance gets Cancel.
             ' The elevated copy finishes the activation.
             Me.Close()

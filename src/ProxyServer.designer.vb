@@ -119,7 +119,7 @@ Partial Class ProxyServer
         '
         Me.chkUseProxyServer.AutoSize = True
         Me.chkUseProxyServer.Checked = My.MySettings.Default.UseProxyServer
-        Me.chkUseProxyServer.DataBindings.Add(New System.Windows.Forms.Binding("Checked", My.MySettings.Default, "UseProxyServer", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
+        Me.chkUseProxyServer.DataBindings.Add(New System.Windows.Forms.Binding("Checked", My.MySettings.Default, "UseProxyServer", True, System.Windows.Forms.DataSourceUpdateMode.Never))
         Me.chkUseProxyServer.Location = New System.Drawing.Point(13, 50)
         Me.chkUseProxyServer.Name = "chkUseProxyServer"
         Me.chkUseProxyServer.Size = New System.Drawing.Size(290, 17)

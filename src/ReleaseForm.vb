@@ -15,7 +15,13 @@ Public Class ReleaseForm
 				' and completes the saved release, and this non-elevated one closes.
 				si.Verb = "runas"
 				VistaTools.SaveMPUpdateData("Release")
-				Process.Start(si)
+				Try
+					Process.Start(si)
+				Catch
+					' The elevation was declined or failed: the saved data goes and this form stays open.
+					VistaTools.DeleteFile()
+					Exit Sub
+				End Try
 				Me.Close()
 			Else
 				ReleaseLicense()

@@ -215,7 +215,7 @@ Public Class VistaTools
                                             "Action," & act & Environment.NewLine, True)
     End Sub
 
-    Private Shared Sub DeleteFile()
+    Public Shared Sub DeleteFile()
         If (System.IO.File.Exists(_mpupdateSettingsFile)) Then
             System.IO.File.Delete(_mpupdateSettingsFile)
         End If

@@ -158,6 +158,7 @@ Public Class RuleTests
 
     <Fact>
     Public Sub ProxyDialog_OpensFromTheTrialAndActivationForms_ItsBoxEnablesTheFields_CancelLeavesThem()
+        Settings.UseProxyServer = False
         Dim states As New List(Of Boolean)
         Dim answerProxy = Sub(proxy As ProxyServer)
                               states.Add(proxy.txtUser.Enabled = proxy.chkUseProxyServer.Checked)
@@ -178,7 +179,7 @@ Public Class RuleTests
                       End Sub)
         Next
         Assert.Equal({True, True, True, True, True, True, True, True}, states)
-        Assert.Equal({"", "", ""}, {Settings.Username, Settings.Domain, Settings.Password})
+        Assert.Equal({"False", "", "", ""}, {Settings.UseProxyServer.ToString(), Settings.Username, Settings.Domain, Settings.Password})
     End Sub
 
     ''' <summary>Runs the trial form's mailing-list sign-up with the boxes given, and returns the messages shown.</summary>
