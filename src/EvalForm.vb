@@ -73,7 +73,7 @@ Public Class EvalForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub btnActivate_Click(sender As Object, e As EventArgs) Handles btnLicense.Click
+    Private Sub btnLicense_Click(sender As Object, e As EventArgs) Handles btnLicense.Click
         ' Cancel is set before closing so the caller sees it. TopMost is cleared so this form
         ' cannot cover the wizard.
         Me.DialogResult = DialogResult.Cancel

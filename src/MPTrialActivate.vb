@@ -171,7 +171,7 @@ Public Class MPTrialActivate
         End Select
     End Function
 
-    Private Sub PasswordUpdateForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MPTrialActivate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.BringToFront()
         Me.Icon = My.Resources.AppIcon
