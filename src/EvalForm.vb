@@ -6,7 +6,7 @@ Imports QlmLicenseLib
 ''' </summary>
 ''' <remarks></remarks>
 Public Class EvalForm
-    Private _prchsURL As String
+    Private _purchaseURL As String
     Private daysRemaining As Integer
 
     ''' <summary>
@@ -23,7 +23,7 @@ Public Class EvalForm
         InitializeComponent()
 
         daysRemaining = TrialDaysRemaining
-        _prchsURL = "www.softwarevendor.example/coilcalc"
+        _purchaseURL = "www.softwarevendor.example/coilcalc"
 
         ' set the position of the form
         Me.StartPosition = FormStartPosition.CenterScreen
@@ -58,9 +58,9 @@ Public Class EvalForm
                 Me.DialogResult = System.Windows.Forms.DialogResult.Yes
                 'open web browser with purchase page
                 Try
-                    System.Diagnostics.Process.Start(_prchsURL)
+                    System.Diagnostics.Process.Start(_purchaseURL)
                 Catch ex As Exception
-                    System.Windows.Forms.MessageBox.Show(String.Format("Unable to open a web browser. Please connect to the internet and navigate to {0} to purchase this software.", _prchsURL, "ActivationWizard.exe"), "Web Connection Failure", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    System.Windows.Forms.MessageBox.Show(String.Format("Unable to open a web browser. Please connect to the internet and navigate to {0} to purchase this software.", _purchaseURL, "ActivationWizard.exe"), "Web Connection Failure", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End Try
             End If
         End If
@@ -142,6 +142,6 @@ Public Class EvalForm
             LabelControl5.Text = String.Format(LabelControl5.Text, daysRemaining)
         End If
         ' The link shows the same URL that Next opens for a purchase.
-        HyperLinkEdit1.EditValue = _prchsURL
+        HyperLinkEdit1.EditValue = _purchaseURL
     End Sub
 End Class
