@@ -96,8 +96,8 @@ Public Class MPTrialActivate
                     strTags &= ",Email Course"
                 End If
 
-                Dim [lib] As New listSubscribeInput
-                With [lib]
+                Dim subscribeInput As New listSubscribeInput
+                With subscribeInput
                     .api_Validate = True 'parameters are validated before sending to the server
                     .api_AccessType = AccessType.xml
                     .api_OutputType = OutputType.json
@@ -126,9 +126,9 @@ Public Class MPTrialActivate
                         .merge_vars.Add("TAG", strTags)
                     End With
                 End With
-                Dim doIT As New listSubscribe([lib])
+                Dim subscribe As New listSubscribe(subscribeInput)
 
-                doIT.Execute()
+                subscribe.Execute()
             End If
 
         Catch ex As Exception
