@@ -36,7 +36,7 @@ Module mplStart
                 Exit Function
             ElseIf clines.Contains("/update") Then
                 Dim sDataFileName = "data\MasterPlanSQL.add"
-                Dim str As String = FileVersionInfo.GetVersionInfo(System.IO.Path.Combine(Application.StartupPath, sDataFileName)).FileVersion
+                Dim sDataFileVersion As String = FileVersionInfo.GetVersionInfo(System.IO.Path.Combine(Application.StartupPath, sDataFileName)).FileVersion
                 Dim strCurVersion As String = My.Computer.Registry.GetValue(My.Settings.RegistryBase_App, "CurrentVersion", "6.0").ToString
                 Dim oLic As New MPLicense(False)
                 Dim NewestVersion As String
