@@ -409,7 +409,7 @@ Public Class MPLicense : Implements IDisposable
         Return CStr(My.Computer.Registry.GetValue(My.Settings.RegistryBase_App, "PracticeType", "US"))
     End Function
 
-    Public Function ActivateProduct(ByVal ActiVationKey As String, ByVal FullName As String, ByVal Email As String, ByVal Phone As String, ByVal FoundVia As String, Optional ByVal InternetActivation As Boolean = True, Optional ByVal ComputerKey As String = "", Optional ByVal Silent As Boolean = False) As Boolean
+    Public Function ActivateProduct(ByVal ActivationKey As String, ByVal FullName As String, ByVal Email As String, ByVal Phone As String, ByVal FoundVia As String, Optional ByVal InternetActivation As Boolean = True, Optional ByVal ComputerKey As String = "", Optional ByVal Silent As Boolean = False) As Boolean
         Dim strResponse As String = String.Empty
         Dim strMessage As String = String.Empty
         Dim strCountry As String = GetCountry()
@@ -421,18 +421,18 @@ Public Class MPLicense : Implements IDisposable
         End If
         ' response and message are passed ByVal, so whatever Activate_AddUser received does
         ' not reach Activate_Product. Both calls start from empty strings.
-        Return Activate_Product(ActiVationKey, Email, strResponse, strMessage, InternetActivation, ComputerKey, Silent)
+        Return Activate_Product(ActivationKey, Email, strResponse, strMessage, InternetActivation, ComputerKey, Silent)
     End Function
 
-    Private Function Activate_Product(ByVal ActiVationKey As String, ByVal Email As String, ByVal response As String, ByVal message As String, ByVal internetActivation As Boolean, ByVal ComputerKey As String, ByVal Silent As Boolean) As Boolean
+    Private Function Activate_Product(ByVal ActivationKey As String, ByVal Email As String, ByVal response As String, ByVal message As String, ByVal internetActivation As Boolean, ByVal ComputerKey As String, ByVal Silent As Boolean) As Boolean
 
         Dim lRval As Boolean = False
         Try
             Select Case internetActivation
                 Case True
-                    lic.ActivateLicenseForUser("51714", ActiVationKey, Email, My.Computer.Name, My.Computer.Name, "BillingPartner", Screen.PrimaryScreen.Bounds.ToString, "", response)
+                    lic.ActivateLicenseForUser("51714", ActivationKey, Email, My.Computer.Name, My.Computer.Name, "BillingPartner", Screen.PrimaryScreen.Bounds.ToString, "", response)
                     If lic.ParseResults(response, licenseInfo, message) = True Then
-                        _actkey = ActiVationKey.Replace("-", "")
+                        _actkey = ActivationKey.Replace("-", "")
                         _compkey = licenseInfo.ComputerKey
                         SetKeys()
                         If Not Silent Then XtraMessageBox.Show(message, "Product Activation")
@@ -445,12 +445,12 @@ Public Class MPLicense : Implements IDisposable
                         ' Offline keys lose every dash and every "ED", not only a leading one.
                         ' For example, "ED12-34" becomes "ED1234" and then "1234". Because of
                         ' this, the ED branch in SetKeys never fires for these keys.
-                        _actkey = ActiVationKey.Replace("-", "")
+                        _actkey = ActivationKey.Replace("-", "")
                         _actkey = _actkey.Replace("ED", "")
                         _compkey = ComputerKey.Replace("-", "")
                         _compkey = _compkey.Replace("ED", "")
                         SetKeys()
-                        XtraMessageBox.Show(String.Format("Product activated. Activation key {0} has been applied to your computer.", ActiVationKey), "Product Activation")
+                        XtraMessageBox.Show(String.Format("Product activated. Activation key {0} has been applied to your computer.", ActivationKey), "Product Activation")
                         lRval = True
                     Else : MsgBox(String.Format("{0}Error activating product: {1}", vbCrLf, message))
                     End If
