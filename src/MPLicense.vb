@@ -483,11 +483,9 @@ Public Class MPLicense : Implements IDisposable
 
     Private Function Activate_AddUser(ByVal FullName As String, ByVal Email As String, ByVal Phone As String, ByVal response As String, ByVal message As String, ByVal strCountry As String, ByVal FoundVia As String) As Boolean
         Dim lRval As Boolean = False
-        Dim lName As String
 
-        lName = FullName
         Try
-            lic.AddUser("51714", lName, Email, Phone, "", "", "", "", "", "", "", "", strCountry, String.Format("{0}_{1}", Screen.PrimaryScreen.Bounds, GetPracticeType()), FoundVia, True, response)
+            lic.AddUser("51714", FullName, Email, Phone, "", "", "", "", "", "", "", "", strCountry, String.Format("{0}_{1}", Screen.PrimaryScreen.Bounds, GetPracticeType()), FoundVia, True, response)
             lRval = lic.ParseResults(response, licenseInfo, message)
             If lRval = False Then
                 MsgBox(String.Format("{0}Error adding user information: {1}", vbCrLf, message))
